@@ -138,6 +138,7 @@ Public Class frmMain
         AddHandler ctlSplitterTextBox.MouseMove, AddressOf ctlSplitter_MouseMove
         AddHandler ctlSplitterTextBorder.MouseDown, AddressOf ctlSplitter_MouseDown
         AddHandler ctlSplitterTextBox.MouseDown, AddressOf ctlSplitter_MouseDown
+        ctlImage.AllowDrop = True
     End Sub
 
     Private Sub frmMain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
@@ -247,8 +248,12 @@ Public Class frmMain
 
     End Function
 
+    Private Sub ctlImage_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ctlImage.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
+    End Sub
+
     Private Sub ctlImage_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ctlImage.DragDrop
-        LoadImage(e.Data.GetData(DataFormats.FileDrop))
+        LoadImage(e.Data.GetData(DataFormats.FileDrop)(0))
     End Sub
 
     Private Sub ctlDark_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlDark.Click
