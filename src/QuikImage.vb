@@ -26,7 +26,8 @@ Public Class QuikImage
         'Make sure the image is in 32bpp
         Select Case mImage.PixelFormat
             Case PixelFormat.Format32bppArgb, PixelFormat.Format32bppPArgb, PixelFormat.Format32bppRgb
-                'Do nothing
+                'Work on a copy, so the image given is never changed
+                mImage = CType(mImage.Clone, Bitmap)
             Case Else
                 ' Other formats are redrawn onto a new 32bpp ARGB bitmap so every pixel is four
                 ' bytes.
