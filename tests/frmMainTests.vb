@@ -2,9 +2,15 @@ Imports System.Drawing.Imaging
 
 Public Class frmMainTests
 
-    Private Shared Function Shown(ByVal form As frmMain) As Bitmap
-        Return CType(form.ctlImage.BackgroundImage, Bitmap)
-    End Function
+    'Each pixel of the picture shown has the colour expected(x, y).
+    Private Shared Sub AssertShown(ByVal form As frmMain, ByVal expected As Func(Of Integer, Integer, Color))
+        Dim shown As Bitmap = CType(form.ctlImage.BackgroundImage, Bitmap)
+        For y As Integer = 0 To shown.Height - 1
+            For x As Integer = 0 To shown.Width - 1
+                Assert.Equal(expected(x, y).ToArgb, shown.GetPixel(x, y).ToArgb)
+            Next
+        Next
+    End Sub
 
     Private Shared Sub RunWhitenoir(ByVal form As frmMain)
         form.cmdDo.PerformClick()
@@ -155,14 +161,8 @@ Public Class frmMainTests
             CallPrivate(form, "LoadImage", NewPicture(16, 16, PixelFormat.Format24bppRgb, AddressOf Grey))
             form.ctlLight.BackColor = Color.White
             RunWhitenoir(form)
-            Dim result As Bitmap = Shown(form)
-            For y As Integer = 0 To 15
-                For x As Integer = 0 To 15
-                    'Grey 128 has a darkness of 50 and 129 one of 49.
-                    Dim expected As Color = If(Grey(x, y).R <= 128, Color.Black, Color.White)
-                    Assert.Equal(expected.ToArgb, result.GetPixel(x, y).ToArgb)
-                Next
-            Next
+            'Grey 128 has a darkness of 50 and 129 one of 49.
+            AssertShown(form, Function(x, y) If(Grey(x, y).R <= 128, Color.Black, Color.White))
             Assert.True(form.cmdOpen.Enabled And form.cmdRevert.Enabled And form.cmdSave.Enabled And form.ctlSplitter.Enabled)
         End Using
     End Sub
@@ -174,11 +174,7 @@ Public Class frmMainTests
             Assert.Equal(PixelFormat.Format32bppArgb, form.ctlImage.BackgroundImage.PixelFormat)
             RunWhitenoir(form)
             form.cmdRevert.PerformClick()
-            For y As Integer = 0 To 15
-                For x As Integer = 0 To 15
-                    Assert.Equal(Grey(x, y).ToArgb, Shown(form).GetPixel(x, y).ToArgb)
-                Next
-            Next
+            AssertShown(form, AddressOf Grey)
             Assert.False(form.cmdSave.Enabled)
         End Using
     End Sub
