@@ -48,7 +48,8 @@ Public Class QuikImage
     End Sub
 
     Public Sub New(ByVal path As String)
-        Me.New(New Bitmap(path))
+        ' The file is read into memory, so it is not held open.
+        Me.New(New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(path))))
     End Sub
 
     Public Sub New(ByVal width As Integer, ByVal height As Integer)

@@ -113,7 +113,7 @@ Public Class frmMain
     End Sub
 
     Private Sub SetImageSize()
-        Dim imgTmp As Image = CType(ctlImage.BackgroundImage.Clone, Image)
+        Dim imgTmp As Image = ctlImage.BackgroundImage
         ' Centre only when the image is strictly smaller in both dimensions.
         If imgTmp.Height < ctlImage.Height AndAlso imgTmp.Width < ctlImage.Width Then
             'Display image in actual size
@@ -205,7 +205,10 @@ Public Class frmMain
             ' This is set only after the last pixel, and the next tick then ends the run.
             objPresentState = ImageState.Nowt
         Catch ex As Exception
-
+            ' The lock is let go and the run ended, so the timer neither blocks nor waits forever.
+            If System.Threading.Monitor.IsEntered(objLock) Then System.Threading.Monitor.Exit(objLock)
+            objPresentState = ImageState.Nowt
+            Me.BeginInvoke(New Action(Sub() MessageBox.Show("An error has occured. " & ex.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)))
         End Try
 
     End Sub
@@ -249,7 +252,8 @@ Public Class frmMain
     End Function
 
     Private Sub ctlImage_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ctlImage.DragEnter
-        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
+        ' A drop loads a picture as Open does, so it is taken only while Open is on.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) AndAlso cmdOpen.Enabled Then e.Effect = DragDropEffects.Copy
     End Sub
 
     Private Sub ctlImage_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ctlImage.DragDrop
@@ -275,7 +279,10 @@ Public Class frmMain
         ' the bitmap still being written.
         System.Threading.Monitor.Enter(objLock)
         blnWait = True
+        ' Each preview copy is disposed once it is replaced; the original and the last result stay.
+        Dim imgShown As Image = ctlImage.BackgroundImage
         ctlImage.BackgroundImage = New Bitmap(objQuikImage.Image)
+        If imgShown IsNot imgOriginalImage AndAlso imgShown IsNot imgNewImage Then imgShown.Dispose()
         blnWait = False
         System.Threading.Monitor.PulseAll(objLock)
         System.Threading.Monitor.Exit(objLock)
@@ -283,7 +290,9 @@ Public Class frmMain
         ' The completion check comes after the snapshot, so the last tick shows the full image
         ' before the controls are re-enabled.
         If objPresentState = ImageState.Nowt Then
+            imgShown = ctlImage.BackgroundImage
             ctlImage.BackgroundImage = objQuikImage.Image
+            imgShown.Dispose()
             imgNewImage = objQuikImage.Image
             cmdRevert.Enabled = True
             cmdSave.Enabled = True

@@ -104,6 +104,13 @@ Public Class frmMainTests
             Assert.Equal(DragDropEffects.Copy, e.Effect)
             Raise(form.ctlImage, "OnDragDrop", e)
             AssertLoaded(form, New Size(40, 30))
+
+            'While a run goes on, Open is off and so a drop is refused.
+            form.cmdDo.PerformClick()
+            e.Effect = DragDropEffects.None
+            Raise(form.ctlImage, "OnDragEnter", e)
+            Assert.Equal(DragDropEffects.None, e.Effect)
+            Assert.True(Until(Function() form.cmdDo.Enabled))
         End Using
     End Sub
 
