@@ -101,13 +101,13 @@ Public Class QuikImage
         End If
         ' Stride is the row length in bytes and may exceed Width*4. For x=3, y=2, stride 40 the
         ' offset is 80+12=92. x must lie in 0 to Width-1 and y in 0 to Height-1.
-        Dim four As Integer = (y * mStride) + (x * 4)
+        Dim offset As Integer = (y * mStride) + (x * 4)
         Dim a, r, g, b As Byte
         ' Each pixel is stored in memory as B, G, R, A.
-        b = mPixels(four)
-        g = mPixels(four + 1)
-        r = mPixels(four + 2)
-        a = mPixels(four + 3)
+        b = mPixels(offset)
+        g = mPixels(offset + 1)
+        r = mPixels(offset + 2)
+        a = mPixels(offset + 3)
         Return Color.FromArgb(a, r, g, b)
     End Function
 
@@ -115,12 +115,12 @@ Public Class QuikImage
         If Not mLocked Then
             Lock()
         End If
-        Dim four As Integer = (y * mStride) + (x * 4)
+        Dim offset As Integer = (y * mStride) + (x * 4)
 
-        mPixels(four) = c.B
-        mPixels(four + 1) = c.G
-        mPixels(four + 2) = c.R
-        mPixels(four + 3) = c.A
+        mPixels(offset) = c.B
+        mPixels(offset + 1) = c.G
+        mPixels(offset + 2) = c.R
+        mPixels(offset + 3) = c.A
 
     End Sub
 
